@@ -626,8 +626,9 @@ Public Class Main
         'Get the current themes details from the file
         Try
             Dim formatter = New BinaryFormatter
-            Dim fs = New FileStream(My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData + "\CurrentTheme.rcctt", FileMode.Open) 'Set the open stream
-            Return formatter.Deserialize(fs) 'Set the theme returned by deserialization
+            Using fs = New FileStream(My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData + "\CurrentTheme.rcctt", FileMode.Open) 'Set the open stream
+                Return formatter.Deserialize(fs) 'Set the theme returned by deserialization
+            End Using
         Catch ex As Exception
             WriteError(ex) 'Write to error log
             Dim PlainTheme = GetPlainTheme()

@@ -24,13 +24,13 @@ Public Class ThemesDialog
             WriteError(ex)
             MessageBox.Show("There was an error saving the theme file. The previous version of the theme file has been restored, however your changes have not been saved.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             If My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData & "\UserThemes.rcctt") Then
-                My.Computer.FileSystem.DeleteFile(My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData & "\UserThemes.rcctt", FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
+                FileIO.FileSystem.DeleteFile(My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData & "\UserThemes.rcctt", FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
             End If
             My.Computer.FileSystem.RenameFile(My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData & "\UserThemesTMP.rcctt", "UserThemes.rcctt")
 
         Finally
             If My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData & "\UserThemesTMP.rcctt") Then
-                My.Computer.FileSystem.DeleteFile(My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData & "\UserThemesTMP.rcctt", FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.SendToRecycleBin)
+                FileIO.FileSystem.DeleteFile(My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData & "\UserThemesTMP.rcctt", FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.SendToRecycleBin)
             End If
         End Try
     End Sub
