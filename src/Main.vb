@@ -32,6 +32,7 @@ Public Class Main
     ''' InspectionTime to 0 and the counter to 00:00.00.
     ''' </summary>
     Private Sub Main_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        My.Computer.FileSystem.CreateDirectory(My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData & "\SessionData")
         'Load the theme
         CurrentTheme = GetCurrentTheme()
 
