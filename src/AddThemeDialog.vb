@@ -175,6 +175,8 @@ Public Class AddThemeDialog
                 If GB.GradientType = GradientBackground.GType.Box Then
                     Me.BackgroundOptions.Controls("Col1Picturebox").BackColor = GB.Colour1
                     Me.BackgroundOptions.Controls("Col2Picturebox").BackColor = GB.Colour2
+                    Me.BackgroundOptions.Controls("DescriptionlblCol1").Text = If(IsNumeric(GB.Colour1.ToKnownColor.ToString), ProcessColour(GB.Colour1), GB.Colour1.ToKnownColor.ToString)
+                    Me.BackgroundOptions.Controls("DescriptionlblCol2").Text = If(IsNumeric(GB.Colour2.ToKnownColor.ToString), ProcessColour(GB.Colour2), GB.Colour2.ToKnownColor.ToString)
                     ' This raises the gradient-type handler, which hides the direction controls
                     ' and draws the Box preview from the two picture boxes. That is why the
                     ' colours are assigned before this line.
@@ -437,12 +439,12 @@ Public Class AddThemeDialog
         Me.BackgroundOptions.Controls.AddRange({GradientTypeLbl, GradientCMB, Col1Lbl, Col2Lbl, Col1Pbox, Col2Pbox, Change1Button, Change2Button, Col1DescriptionLbl, Col2DescriptionLbl, DirectionLbl, DirectionCMB, PreviewLbl, PreviewPbox})
 
         'Draw a default gradient preview
-        Dim G As Graphics = GetPBoxGraphicsObject()
         Dim Area As New RectangleF(0, 0, 80, 80)
         ' Black to white matches the Col1 and Col2 defaults above, so the first preview agrees
         ' with the swatches.
-        Dim GradientBrush As New Drawing2D.LinearGradientBrush(Area, Color.Black, Color.White, GetLinearDirection)
-        G.FillRectangle(GradientBrush, Area)
+        Using G As Graphics = GetPBoxGraphicsObject(), GradientBrush As New Drawing2D.LinearGradientBrush(Area, Color.Black, Color.White, GetLinearDirection)
+            G.FillRectangle(GradientBrush, Area)
+        End Using
     End Sub
 
     Function ProcessColour(ByVal KColour As Color) As String
@@ -466,25 +468,26 @@ Public Class AddThemeDialog
             'Display linear options
             Me.BackgroundOptions.Controls("Directionlbl").Visible = True
             Me.BackgroundOptions.Controls("DirectionCMB").Visible = True
-            Dim G As Graphics = GetPBoxGraphicsObject()
             Dim Area As New RectangleF(0, 0, 80, 80)
-            Dim GradientBrush As New Drawing2D.LinearGradientBrush(Area, Me.BackgroundOptions.Controls("Col1Picturebox").BackColor, Me.BackgroundOptions.Controls("Col2Picturebox").BackColor, GetLinearDirection)
-            G.FillRectangle(GradientBrush, Area)
+            Using G As Graphics = GetPBoxGraphicsObject(), GradientBrush As New Drawing2D.LinearGradientBrush(Area, Me.BackgroundOptions.Controls("Col1Picturebox").BackColor, Me.BackgroundOptions.Controls("Col2Picturebox").BackColor, GetLinearDirection)
+                G.FillRectangle(GradientBrush, Area)
+            End Using
 
         Else
             'Display Box/centre controls
             'Hide direction controls
             Me.BackgroundOptions.Controls("Directionlbl").Visible = False
             Me.BackgroundOptions.Controls("DirectionCMB").Visible = False
-            Dim G As Graphics = GetPBoxGraphicsObject()
-            Dim GP As New Drawing2D.GraphicsPath
-            GP.AddRectangle(New Rectangle(0, 0, 80, 80))
-            ' The brush blends from CenterColor at the middle of the rectangle to the single
-            ' surround colour, which is applied to every point on the edge.
-            Dim PGB As New Drawing2D.PathGradientBrush(GP)
-            PGB.CenterColor = Me.BackgroundOptions.Controls("Col1Picturebox").BackColor
-            PGB.SurroundColors = {Me.BackgroundOptions.Controls("Col2Picturebox").BackColor}
-            G.FillPath(PGB, GP)
+            Using G As Graphics = GetPBoxGraphicsObject(), GP As New Drawing2D.GraphicsPath
+                GP.AddRectangle(New Rectangle(0, 0, 80, 80))
+                ' The brush blends from CenterColor at the middle of the rectangle to the single
+                ' surround colour, which is applied to every point on the edge.
+                Using PGB As New Drawing2D.PathGradientBrush(GP)
+                    PGB.CenterColor = Me.BackgroundOptions.Controls("Col1Picturebox").BackColor
+                    PGB.SurroundColors = {Me.BackgroundOptions.Controls("Col2Picturebox").BackColor}
+                    G.FillPath(PGB, GP)
+                End Using
+            End Using
         End If
     End Sub
 
@@ -520,7 +523,9 @@ Public Class AddThemeDialog
     Function GetPBoxGraphicsObject() As Graphics
         'Create the reference bitmap
         Dim BM As New Bitmap(Me.BackgroundOptions.Controls("GradientPreviewBox").Width, Me.BackgroundOptions.Controls("GradientPreviewBox").Height)
+        Dim Replaced As Image = DirectCast(Me.BackgroundOptions.Controls("GradientPreviewBox"), PictureBox).Image
         DirectCast(Me.BackgroundOptions.Controls("GradientPreviewBox"), PictureBox).Image = BM
+        If Replaced IsNot Nothing Then Replaced.Dispose() 'the bitmap of the previous preview
 
         'Return the graphics object
         Return Graphics.FromImage(BM)
@@ -528,33 +533,34 @@ Public Class AddThemeDialog
 
     Sub DrawPreviewGradient()
         If Me.BackgroundOptions.Controls("GradientTypeCMB").Text = "Linear" Then
-            Dim G As Graphics = GetPBoxGraphicsObject()
             Dim Area As New RectangleF(0, 0, 80, 80)
             Dim Col1 As Color = Me.BackgroundOptions.Controls("Col1Picturebox").BackColor
             Dim Col2 As Color = Me.BackgroundOptions.Controls("Col2Picturebox").BackColor
-            Dim GradientBrush As New Drawing2D.LinearGradientBrush(Area, Col1, Col2, GetLinearDirection)
-            G.FillRectangle(GradientBrush, Area)
+            Using G As Graphics = GetPBoxGraphicsObject(), GradientBrush As New Drawing2D.LinearGradientBrush(Area, Col1, Col2, GetLinearDirection)
+                G.FillRectangle(GradientBrush, Area)
+            End Using
         Else
             'Draw the Box/centre gradient
-            Dim G As Graphics = GetPBoxGraphicsObject()
-            Dim GP As New Drawing2D.GraphicsPath
-            GP.AddRectangle(New Rectangle(0, 0, 80, 80))
-            Dim PGB As New Drawing2D.PathGradientBrush(GP)
-            Dim Col1 As Color = Me.BackgroundOptions.Controls("Col1Picturebox").BackColor
-            Dim Cols() As Color = {Me.BackgroundOptions.Controls("Col2Picturebox").BackColor}
-            PGB.CenterColor = Col1
-            PGB.SurroundColors = Cols
-            G.FillPath(PGB, GP)
+            Using G As Graphics = GetPBoxGraphicsObject(), GP As New Drawing2D.GraphicsPath
+                GP.AddRectangle(New Rectangle(0, 0, 80, 80))
+                Using PGB As New Drawing2D.PathGradientBrush(GP)
+                    Dim Col1 As Color = Me.BackgroundOptions.Controls("Col1Picturebox").BackColor
+                    Dim Cols() As Color = {Me.BackgroundOptions.Controls("Col2Picturebox").BackColor}
+                    PGB.CenterColor = Col1
+                    PGB.SurroundColors = Cols
+                    G.FillPath(PGB, GP)
+                End Using
+            End Using
         End If
     End Sub
 
     Private Sub ChangeLinearGradientDirection(ByVal sender As Object, ByVal e As EventArgs)
         'Generates the linear gradient with the new linear direction
-        Dim G As Graphics = GetPBoxGraphicsObject()
         Dim Area As New RectangleF(0, 0, 80, 80)
 
-        Dim GradientBrush As New Drawing2D.LinearGradientBrush(Area, Me.BackgroundOptions.Controls("Col1Picturebox").BackColor, Me.BackgroundOptions.Controls("Col2Picturebox").BackColor, GetLinearDirection)
-        G.FillRectangle(GradientBrush, Area)
+        Using G As Graphics = GetPBoxGraphicsObject(), GradientBrush As New Drawing2D.LinearGradientBrush(Area, Me.BackgroundOptions.Controls("Col1Picturebox").BackColor, Me.BackgroundOptions.Controls("Col2Picturebox").BackColor, GetLinearDirection)
+            G.FillRectangle(GradientBrush, Area)
+        End Using
     End Sub
 
     Function GetLinearDirection() As Drawing2D.LinearGradientMode
@@ -626,7 +632,7 @@ Public Class AddThemeDialog
             'Use the user's pictures folder
             Me.OpenFileDialog.InitialDirectory = My.Computer.FileSystem.SpecialDirectories.MyPictures
         Else
-            Me.OpenFileDialog.InitialDirectory = CurrentFile
+            Me.OpenFileDialog.InitialDirectory = IO.Path.GetDirectoryName(CurrentFile)
             ' This pre-selects the current file's name in the dialog.
             Me.OpenFileDialog.FileName = GetFileName(CurrentFile)
         End If

@@ -195,6 +195,9 @@ Public Class Main
         'Deletes an individual time
         TimesFlowLayoutPanel.Controls.RemoveByKey(e.Name)
         Times.Remove(e.Name)
+        ' A Dictionary fills the freed slot with the next time it is given, which would then no
+        ' longer come last. A copy has no freed slot, so the times stay in the order of the solves.
+        Times = Times.ToDictionary(Function(i) i.Key, Function(i) i.Value)
         'If there is no time left in the control reset everything else
         If Times.Count = 0 Then
             ResetControls()
@@ -592,10 +595,10 @@ Public Class Main
         End If
         Try
             Dim Deserializer As New BinaryFormatter
-            Dim fs As FileStream = System.IO.File.Open(File, FileMode.Open)
             Dim savedTimes As New List(Of Double)
-            savedTimes = Deserializer.Deserialize(fs)
-            fs.Close()
+            Using fs As FileStream = System.IO.File.Open(File, FileMode.Open)
+                savedTimes = Deserializer.Deserialize(fs)
+            End Using
             For Each Time In savedTimes
                 ' Saved values are whole milliseconds, so rounding leaves them unchanged.
                 AddTime(New TimeSpan(0, 0, 0, 0, Math.Round(Time)))

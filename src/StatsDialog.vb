@@ -31,28 +31,28 @@ Public Class StatsDialog
     End Sub
     Private Function LoadDataFiles()
         ' load in all the times from saved files
-        Try
-            Dim binaryFormatter As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter()    ' formatter for loading files
-            Dim V As Session                    ' carrier to read session files into
-            For Each sessionFile In My.Computer.FileSystem.GetFiles(My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData & "\SessionData\", FileIO.SearchOption.SearchTopLevelOnly, "SessionFile*.bin")     ' session data files
+        Dim LoadError As Boolean                ' set when a file could not be loaded
+        Dim binaryFormatter As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter()    ' formatter for loading files
+        Dim V As Session                        ' carrier to read session files into
+        For Each sessionFile In My.Computer.FileSystem.GetFiles(My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData & "\SessionData\", FileIO.SearchOption.SearchTopLevelOnly, "SessionFile*.bin")     ' session data files
+            Try
                 Using reader As System.IO.FileStream = IO.File.OpenRead(sessionFile)                        ' read in files
                     V = CType(binaryFormatter.Deserialize(reader), Session)                            ' read session data instance
                     Sessions.Add(V)                                                                 ' add to sessions list
                 End Using
 
-            Next
+            Catch ex As Exception
+                ' the file that failed is skipped and the rest are still loaded
+                My.Computer.FileSystem.WriteAllText(My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData & "\ErrorLog.txt", (Now.ToString & ex.Message & ControlChars.NewLine), True)        ' write error log for error
+                LoadError = True
+            End Try
+        Next
 
-            Return False                        ' if no error occured and load successful return false
-
-        Catch ex As Exception
-
-            My.Computer.FileSystem.WriteAllText(My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData & "\ErrorLog.txt", (Now.ToString & ex.Message & ControlChars.NewLine), True)        ' write error log for error
-
+        If LoadError Then
             MessageBox.Show("There was an error loading the session files. The files affected have not been loaded." & ControlChars.NewLine & "If this error persists please look at the documentation.", "Load Error" _
                             , MessageBoxButtons.OK, MessageBoxIcon.Error)       ' inform user of the error
-            Return True                         ' if error occured, return true
-
-        End Try
+        End If
+        Return LoadError                        ' true if a file could not be loaded, else false
 
     End Function
 

@@ -124,8 +124,9 @@ Public Class SolidColour
     Public Overrides Function GetBackgroundImage() As System.Drawing.Image
         ' A 600x600 bitmap is enough for a flat colour, since Stretch scales it to any size.
         Dim bmp As New Bitmap(600, 600)
-        Dim img As Graphics = Graphics.FromImage(bmp)
-        img.Clear(m_Colour)
+        Using img As Graphics = Graphics.FromImage(bmp)
+            img.Clear(m_Colour)
+        End Using
         Return (bmp)
     End Function
 
@@ -146,27 +147,31 @@ Public Class GradientBackground
         ' The 1024x768 size is fixed. Because the layout is Stretch, the image gets scaled to the
         ' target area.
         Dim bmp As New Bitmap(1024, 768)
-        Dim img As Graphics = Graphics.FromImage(bmp)
+        Using img As Graphics = Graphics.FromImage(bmp)
 
-        ' Box draws a path gradient over the whole rectangle: Colour1 at the centre, fading to
-        ' Colour2 at every edge. GradientDirection is ignored here.
-        If GradientType = GType.Box Then
-            Dim gp As New GraphicsPath
-            gp.AddRectangle(New Rectangle(0, 0, 1024, 768))
-            Dim b As New PathGradientBrush(gp)
-            Dim centreColor As Color = Colour1
-            Dim colors() As Color = {Colour2}
-            b.CenterColor = centreColor
-            b.SurroundColors = colors
-            img.FillPath(b, gp)
-            Return bmp
-        Else
-            Dim rect As RectangleF = New RectangleF(0, 0, 1024, 768)
-            Dim GMode As LinearGradientMode = GradientDirection
-            Dim b As New LinearGradientBrush(rect, Colour1, Colour2, GMode)
-            img.FillRectangle(b, rect)
-            Return bmp
-        End If
+            ' Box draws a path gradient over the whole rectangle: Colour1 at the centre, fading to
+            ' Colour2 at every edge. GradientDirection is ignored here.
+            If GradientType = GType.Box Then
+                Using gp As New GraphicsPath
+                    gp.AddRectangle(New Rectangle(0, 0, 1024, 768))
+                    Using b As New PathGradientBrush(gp)
+                        Dim centreColor As Color = Colour1
+                        Dim colors() As Color = {Colour2}
+                        b.CenterColor = centreColor
+                        b.SurroundColors = colors
+                        img.FillPath(b, gp)
+                        Return bmp
+                    End Using
+                End Using
+            Else
+                Dim rect As RectangleF = New RectangleF(0, 0, 1024, 768)
+                Dim GMode As LinearGradientMode = GradientDirection
+                Using b As New LinearGradientBrush(rect, Colour1, Colour2, GMode)
+                    img.FillRectangle(b, rect)
+                    Return bmp
+                End Using
+            End If
+        End Using
     End Function
 
     ''' <summary>

@@ -26,7 +26,9 @@ Public Class ThemesDialog
             If My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData & "\UserThemes.rcctt") Then
                 FileIO.FileSystem.DeleteFile(My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData & "\UserThemes.rcctt", FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
             End If
-            My.Computer.FileSystem.RenameFile(My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData & "\UserThemesTMP.rcctt", "UserThemes.rcctt")
+            If My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData & "\UserThemesTMP.rcctt") Then
+                My.Computer.FileSystem.RenameFile(My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData & "\UserThemesTMP.rcctt", "UserThemes.rcctt")
+            End If
 
         Finally
             If My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData & "\UserThemesTMP.rcctt") Then
@@ -41,9 +43,9 @@ Public Class ThemesDialog
                 My.Computer.FileSystem.DeleteFile(My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData & "\CurrentTheme.rcctt")
             End If
             Dim formatter As New BinaryFormatter()
-            Dim stream As Stream = File.Create(My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData & "\CurrentTheme.rcctt")
-            formatter.Serialize(stream, SelectedTheme)
-            stream.Close()
+            Using stream As Stream = File.Create(My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData & "\CurrentTheme.rcctt")
+                formatter.Serialize(stream, SelectedTheme)
+            End Using
         Catch ex As Exception
             WriteError(ex)
         End Try
@@ -63,15 +65,14 @@ Public Class ThemesDialog
     Private Sub LoadAllThemes()
         Try
             If My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData & "\UserThemes.rcctt") Then
-                Dim stream As Stream = File.OpenRead(My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData & "\UserThemes.rcctt")
-                Dim formatter As New BinaryFormatter()
-                Themes = DirectCast(formatter.Deserialize(stream), List(Of Theme))
+                Using stream As Stream = File.OpenRead(My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData & "\UserThemes.rcctt")
+                    Dim formatter As New BinaryFormatter()
+                    Themes = DirectCast(formatter.Deserialize(stream), List(Of Theme))
 
-                For Each thm As Theme In Themes
-                    ThemesList.Items.Add(thm)
-                Next
-
-                stream.Close()
+                    For Each thm As Theme In Themes
+                        ThemesList.Items.Add(thm)
+                    Next
+                End Using
             Else
                 ThemesList.SelectedIndex = 0 'select the None theme
             End If
@@ -83,10 +84,9 @@ Public Class ThemesDialog
     Private Sub LoadCurrentTheme()
         Try
             Dim formatter As New BinaryFormatter()
-            Dim stream As New FileStream(My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData & "\CurrentTheme.rcctt", FileMode.Open)
-            SelectedTheme = DirectCast(formatter.Deserialize(stream), Theme)
-
-            stream.Close()
+            Using stream As New FileStream(My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData & "\CurrentTheme.rcctt", FileMode.Open)
+                SelectedTheme = DirectCast(formatter.Deserialize(stream), Theme)
+            End Using
         Catch ex As Exception
             WriteError(ex)
         End Try
@@ -94,10 +94,11 @@ Public Class ThemesDialog
 
     Private Sub ThemesDialog_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ThemesList.Items.Clear() 'Clearing the visual collection of Themes
+        Themes.Clear() 'and the themes behind it, so that those of a cancelled visit are not saved later
         ThemesList.Items.Add("None")
         LoadAllThemes()
         LoadCurrentTheme()
-        If SelectedTheme.Name = "None" Then
+        If SelectedTheme Is Nothing OrElse SelectedTheme.Name = "None" Then
             ThemesList.SelectedItem = "None"
         Else
             ThemesList.Text = SelectedTheme.Name
@@ -121,7 +122,7 @@ Public Class ThemesDialog
                     If ThemesList.FindStringExact(tmpname) >= 0 Then
                         'that tmpname is also in use
                         'increment counter and try again
-                        tmpname = String.Format(tname & " ({0})", addon.ToString)
+                        tmpname = String.Format("{0} ({1})", tname, addon.ToString)
                         addon += 1
                     Else
                         'We have found an avaliable name
@@ -217,11 +218,12 @@ Public Class ThemesDialog
         If (OpenFileDialog.ShowDialog() = Windows.Forms.DialogResult.OK) Then
             Try
                 Dim binaryFormatter As New BinaryFormatter()
-                Dim stream As Stream = File.OpenRead(OpenFileDialog.FileName)
-                Dim th As Theme = DirectCast(binaryFormatter.Deserialize(stream), Theme)
-                Themes.Add(th)
-                ThemesList.Items.Add(th)
-                stream.Close()
+                binaryFormatter.Binder = New ThemeBinder()
+                Using stream As Stream = File.OpenRead(OpenFileDialog.FileName)
+                    Dim th As Theme = DirectCast(binaryFormatter.Deserialize(stream), Theme)
+                    Themes.Add(th)
+                    ThemesList.Items.Add(th)
+                End Using
             Catch ex As Exception
                 WriteError(ex)
                 MessageBox.Show("There was an error reading the theme file. Check that you selected the correct file and try again." & vbNewLine & "If the error persists obtain a new copy of the theme file or look at the 'Reporting Errors' section of the documentation.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Hand)
@@ -244,9 +246,12 @@ Public Class ThemesDialog
                 Dim th As Theme = DirectCast(ThemesList.SelectedItem, Theme)
                 Dim bo As Boolean = th.IsAuthorEditable
                 th.IsAuthorEditable = False
-                formatter.Serialize(stream, th)
-                stream.Close()
-                th.IsAuthorEditable = bo
+                Try
+                    formatter.Serialize(stream, th)
+                Finally
+                    th.IsAuthorEditable = bo
+                    stream.Close()
+                End Try
             Catch ex As Exception
                 WriteError(ex)
                 MessageBox.Show("There was an error saving the theme file. Make sure you selected a valid file path and try again." & vbNewLine & "If the error persists look at the 'Reporting Errors' section of the documentation.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Hand)
@@ -260,5 +265,24 @@ Public Class ThemesDialog
     Dim Themes As New List(Of Theme)
     Dim SelectedTheme As Theme
     Dim Editing As Boolean
+
+    ''' <summary>
+    ''' An imported theme file may come from anyone, so only the types that a theme is made of
+    ''' are read from it; any other type in the file refuses the whole import.
+    ''' </summary>
+    Private Class ThemeBinder
+        Inherits System.Runtime.Serialization.SerializationBinder
+
+        Private Shared ReadOnly ThemeTypes() As Type = {GetType(Theme), GetType(Background), GetType(SolidColour), GetType(GradientBackground), GetType(GradientBackground.GType),
+            GetType(Drawing2D.LinearGradientMode), GetType(ImageBackground), GetType(ImageLayout), GetType(Image), GetType(Bitmap), GetType(Font), GetType(FontStyle),
+            GetType(GraphicsUnit), GetType(Color), GetType(Color())}
+
+        Public Overrides Function BindToType(ByVal assemblyName As String, ByVal typeName As String) As Type
+            For Each ThemeType As Type In ThemeTypes
+                If ThemeType.FullName = typeName Then Return ThemeType
+            Next
+            Throw New System.Runtime.Serialization.SerializationException("A theme file cannot hold the type " & typeName & ".")
+        End Function
+    End Class
 
 End Class

@@ -58,8 +58,7 @@ Public Class TimeControl
         MyBase.New()
 
         Me.InitializeComponent()
-        ' Assigns the field only, so the label keeps its designer text until the Time setter runs.
-        Me.m_Time = Time
+        Me.Time = Time
         Me.m_IsBest = False
     End Sub
 
@@ -67,16 +66,13 @@ Public Class TimeControl
         MyBase.New()
 
         Me.InitializeComponent()
-        Me.m_Time = Time
-        ' Sets the flag without the colour change that the IsBest setter applies.
-        Me.m_IsBest = Best
+        Me.Time = Time
+        Me.IsBest = Best
     End Sub
 
     Private Sub CloseButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CloseButton.Click
         Dim CloseArgs As New CloseEventArgs 'Create the new event argument
         CloseArgs.Name = Me.Name            'Set the name of the control failing
-        ' Takes the label text, which can differ from Time when the field was set through a
-        ' constructor.
         CloseArgs.Time = Me.Timelbl.Text    'Set the text of the time for identification
         RaiseEvent CloseClicked(Me, CloseArgs)  'Raise the event to all parents and the calling class
     End Sub

@@ -41,11 +41,19 @@ Public Class SessionTests
         today.AddRange(main.Times.Values)
         RecordSession(Date.Today.AddDays(-20), 4000, 6000)
         RecordSession(Date.Today.AddDays(-45), 9000)
+        For i = 1 To 3
+            File.WriteAllText(Path.Combine(AppData, "SessionData", "SessionFileJunk" & i & ".bin"), "no session here")
+        Next
 
         Dim week, days30, days60 As List(Of CalreRo.TimesReport)
         Dim customShown As Boolean
         Dim message As String = Nothing
+        Dim loadMessage As String = Nothing
         Answer(Sub() main.StatsToolStripMenuItem.PerformClick(),
+               Sub(box)
+                   loadMessage = MessageText(box)
+                   ClickButton(box, "OK")
+               End Sub,
                Sub(dialog)
                    Dim stats = DirectCast(dialog, CalreRo.StatsDialog)
                    week = Rows(stats)
@@ -68,6 +76,7 @@ Public Class SessionTests
                    ClickButton(stats, "Close")
                End Sub)
 
+        Assert.StartsWith("There was an error loading the session files.", loadMessage)
         Dim row = week.Single()
         Assert.Equal(Date.Today, row.RepDate)
         Assert.Equal(Math.Round(today.Average() / 1000, 2), row.Average)

@@ -172,6 +172,44 @@ Public Class ThemeTests
         main.Close()
     End Sub
 
+    <Fact>
+    Public Sub ThemesCopeWithACancelledVisitAMissingCurrentThemeAndAFailedSave()
+        Dim main = StartMain()
+        InThemes(main, Sub(themes)
+                           AddTheme(themes, "Cancelled", Sub(add) Return)
+                           ClickButton(themes, "Cancel")
+                       End Sub)
+        InThemes(main, Sub(themes)
+                           AddTheme(themes, "Sky", Sub(add) Return)
+                           ClickButton(themes, "OK")
+                       End Sub)
+        File.Delete(Path.Combine(AppData, "CurrentTheme.rcctt"))
+        main = Restart()
+        InThemes(main, Sub(themes)
+                           Assert.Equal({"None", "Sky"}, themes.ThemesList.Items.Cast(Of Object).Select(Function(i) i.ToString()))
+                           Assert.Equal("None", themes.ThemesList.Text)
+                           ClickButton(themes, "Cancel")
+                       End Sub)
+
+        Dim saved = Path.Combine(AppData, "UserThemes.rcctt")
+        Dim message As String = Nothing
+        File.Delete(saved)
+        Directory.CreateDirectory(saved)
+        Try
+            InThemes(main, Sub(themes)
+                               Answer(Sub() ClickButton(themes, "OK"),
+                                      Sub(box)
+                                          message = MessageText(box)
+                                          ClickButton(box, "OK")
+                                      End Sub)
+                           End Sub)
+        Finally
+            Directory.Delete(saved)
+        End Try
+        Assert.StartsWith("There was an error saving the theme file.", message)
+        main.Close()
+    End Sub
+
     Private Shared Sub InThemes(ByVal main As CalreRo.Main, ByVal answer As Action(Of CalreRo.ThemesDialog))
         Ui.Answer(Sub() main.ThemesToolStripMenuItem.PerformClick(), Sub(dialog) answer(DirectCast(dialog, CalreRo.ThemesDialog)))
     End Sub

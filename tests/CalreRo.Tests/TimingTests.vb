@@ -51,9 +51,12 @@ Public Class TimingTests
         Assert.Equal("Best: " & left(1).Time, main.Bestlbl.Text)
         Assert.Equal("Total Average: " & Shown(main.Times.Values.Average()), main.Totalavlbl.Text)
         Assert.EndsWith("Solves: 2", main.Numsolveslbl.Text)
+        Solve(main, 60)
+        Assert.Equal(TimeControls(main).Select(Function(c) c.Name), main.Times.Keys)
 
-        Click(left(0).CloseButton)
-        Click(left(1).CloseButton)
+        For Each time In TimeControls(main)
+            Click(time.CloseButton)
+        Next
         Assert.Empty(TimeControls(main))
         Assert.Equal("Best: 00:00.00", main.Bestlbl.Text)
         Assert.Equal("Total Average: 00:00.00", main.Totalavlbl.Text)
@@ -61,6 +64,12 @@ Public Class TimingTests
         Solve(main, 300)
         Assert.True(TimeControls(main)(0).IsBest)
         main.Close()
+
+        Dim made As New CalreRo.TimeControl("00:12.34", True)
+        Dim reported As String = Nothing
+        AddHandler made.CloseClicked, Sub(sender, e) reported = e.Time
+        Click(made.CloseButton)
+        Assert.Equal({"00:12.34", "00:12.34", Color.Firebrick.Name, "00:05.00"}, {made.Timelbl.Text, reported, made.Timelbl.ForeColor.Name, New CalreRo.TimeControl("00:05.00").Timelbl.Text})
     End Sub
 
     <Fact>

@@ -102,7 +102,7 @@ Public Module Ui
         Dim mine = Depth
         Dim look = Sub()
                                If Depth <> mine Then Return
-                               Dim dialog = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Visible AndAlso Not before.Contains(f) AndAlso Not opened.Contains(f))
+                               Dim dialog = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Visible AndAlso HasLoaded(f) AndAlso Not before.Contains(f) AndAlso Not opened.Contains(f))
                                If dialog IsNot Nothing Then opened.Add(dialog)
                                If dialog IsNot Nothing AndAlso failure Is Nothing AndAlso (answering OrElse answered = answers.Length) Then
                                    failure = New InvalidOperationException("Unexpected dialog: " & dialog.Text & " " & MessageText(dialog))
@@ -136,6 +136,14 @@ Public Module Ui
         If failure Is Nothing AndAlso answered < answers.Length Then failure = New InvalidOperationException(answers.Length - answered & " expected dialog(s) did not open")
         If failure IsNot Nothing Then ExceptionDispatchInfo.Capture(failure).Throw()
     End Sub
+
+    ''' <summary>
+    ''' Whether a form has finished loading and is on the screen, so that a dialog that shows a
+    ''' message while it loads is answered after that message.
+    ''' </summary>
+    Private Function HasLoaded(ByVal form As Form) As Boolean
+        Return CBool(GetType(Form).GetField("shown_raised", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(form))
+    End Function
 
     ''' <summary>
     ''' The text of a message box.
