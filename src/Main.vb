@@ -136,8 +136,7 @@ Public Class Main
 
             ' The old best control is found by matching its stored value against BestTime. Both
             ' are floored the same way, so they compare equal.
-            Dim OldBest = TimesFlowLayoutPanel.Controls.Item(oldBestTimeName.First())
-            Dim OldBestTimeControl As TimeControl = OldBest
+            Dim OldBestTimeControl As TimeControl = TimesFlowLayoutPanel.Controls.Item(oldBestTimeName.First())
             OldBestTimeControl.IsBest = False
 
 
@@ -529,18 +528,17 @@ Public Class Main
         Dim Scramble = "Scramble: "
         Dim Moves() As String = {"F", "F'", "R", "R'", "L", "L'", "B", "B'", "U", "U'", "D", "D'", "U2", "R2", "D2", "B2", "L2"} 'A list of the possible moves
         Dim RandomNumber As Integer 'The chosen move
-        Dim Prev As Integer 'The prior move to the one chosen
+        Dim MoveNumber As Integer 'The number of the move being chosen
         Dim PrevLetter As String = "" 'The first letter of the prior move
 
         Randomize()
         Dim r As New Random
-        ' Prev is the loop counter, and decrementing it repeats the iteration. The scramble
+        ' MoveNumber is the loop counter, and decrementing it repeats the iteration. The scramble
         ' therefore always has 25 moves, and no move turns the same face as the one before. For
         ' example, after "R", both "R'" and "R2" are rejected.
-        For Prev = 0 To 24
-            ' Next(17) returns 0 to 16, one index for each entry of Moves.
-            RandomNumber = r.Next(17)
-            If Prev = 0 Then
+        For MoveNumber = 0 To 24
+            RandomNumber = r.Next(Moves.Length)
+            If MoveNumber = 0 Then
                 'If there is no restriction yet
                 Scramble &= Moves(RandomNumber) & " "
                 PrevLetter = Moves(RandomNumber)
@@ -548,7 +546,7 @@ Public Class Main
                 ' On the first pass PrevLetter holds the whole move (for example "U2"), so only
                 ' its first letter is compared.
                 If (Moves(RandomNumber).Contains(PrevLetter.Substring(0, 1))) Then
-                    Prev -= 1
+                    MoveNumber -= 1
                 Else
 
                     Scramble &= Moves(RandomNumber) & " "
@@ -635,9 +633,8 @@ Public Class Main
             End Using
         Catch ex As Exception
             WriteError(ex) 'Write to error log
-            Dim PlainTheme = GetPlainTheme()
             My.Settings.UsingNoTheme = True
-            Return PlainTheme 'If file missing use plain theme
+            Return GetPlainTheme() 'If file missing use plain theme
         End Try
     End Function
 
