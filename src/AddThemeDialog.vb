@@ -449,14 +449,14 @@ Public Class AddThemeDialog
 
     Function ProcessColour(ByVal KColour As Color) As String
         Dim FormatString As String = "{0},{1},{2},{3}"
-        Dim A(3) As Object
-        ' A(3) declares four elements, indices 0 to 3, one for each of A, R, G and B. Opaque red
-        ' comes out as "255,255,0,0", alpha first.
-        A(0) = KColour.A.ToString 'Simply adding the Object to the array will not convert it to type 'String', and thus the format method will fail - Somehow errors aren't thrown but it fails! Therefore we need to explicitly call .ToString as below.
-        A(1) = KColour.R.ToString
-        A(2) = KColour.G.ToString
-        A(3) = KColour.B.ToString
-        Return String.Format(FormatString, A)
+        Dim ColourParts(3) As Object
+        ' ColourParts(3) declares four elements, indices 0 to 3, one for each of A, R, G and B.
+        ' Opaque red comes out as "255,255,0,0", alpha first.
+        ColourParts(0) = KColour.A
+        ColourParts(1) = KColour.R
+        ColourParts(2) = KColour.G
+        ColourParts(3) = KColour.B
+        Return String.Format(FormatString, ColourParts)
     End Function
 
     ''' <summary>
@@ -544,10 +544,8 @@ Public Class AddThemeDialog
             Using G As Graphics = GetPBoxGraphicsObject(), GP As New Drawing2D.GraphicsPath
                 GP.AddRectangle(New Rectangle(0, 0, 80, 80))
                 Using PGB As New Drawing2D.PathGradientBrush(GP)
-                    Dim Col1 As Color = Me.BackgroundOptions.Controls("Col1Picturebox").BackColor
-                    Dim Cols() As Color = {Me.BackgroundOptions.Controls("Col2Picturebox").BackColor}
-                    PGB.CenterColor = Col1
-                    PGB.SurroundColors = Cols
+                    PGB.CenterColor = Me.BackgroundOptions.Controls("Col1Picturebox").BackColor
+                    PGB.SurroundColors = {Me.BackgroundOptions.Controls("Col2Picturebox").BackColor}
                     G.FillPath(PGB, GP)
                 End Using
             End Using

@@ -20,7 +20,7 @@ Public Class Theme
     Private m_TimerFont As Font
     Public Property TimerFont() As Font
         Get
-            Return (m_TimerFont)
+            Return m_TimerFont
         End Get
         Set(ByVal value As Font)
             m_TimerFont = value
@@ -127,7 +127,7 @@ Public Class SolidColour
         Using img As Graphics = Graphics.FromImage(bmp)
             img.Clear(m_Colour)
         End Using
-        Return (bmp)
+        Return bmp
     End Function
 
     Public Sub New(ByVal Colour As Color)
@@ -155,18 +155,15 @@ Public Class GradientBackground
                 Using gp As New GraphicsPath
                     gp.AddRectangle(New Rectangle(0, 0, 1024, 768))
                     Using b As New PathGradientBrush(gp)
-                        Dim centreColor As Color = Colour1
-                        Dim colors() As Color = {Colour2}
-                        b.CenterColor = centreColor
-                        b.SurroundColors = colors
+                        b.CenterColor = Colour1
+                        b.SurroundColors = {Colour2}
                         img.FillPath(b, gp)
                         Return bmp
                     End Using
                 End Using
             Else
                 Dim rect As RectangleF = New RectangleF(0, 0, 1024, 768)
-                Dim GMode As LinearGradientMode = GradientDirection
-                Using b As New LinearGradientBrush(rect, Colour1, Colour2, GMode)
+                Using b As New LinearGradientBrush(rect, Colour1, Colour2, GradientDirection)
                     img.FillRectangle(b, rect)
                     Return bmp
                 End Using
