@@ -32,13 +32,13 @@ Public Class StatsDialog
     Private Function LoadDataFiles()
         ' load in all the times from saved files
         Dim LoadError As Boolean                ' set when a file could not be loaded
-        Dim binaryFormatter As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter()    ' formatter for loading files
-        Dim V As Session                        ' carrier to read session files into
+        Dim binaryFormatter As New BinaryFormatter()    ' formatter for loading files
+        Dim LoadedSession As Session            ' carrier to read session files into
         For Each sessionFile In My.Computer.FileSystem.GetFiles(My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData & "\SessionData\", FileIO.SearchOption.SearchTopLevelOnly, "SessionFile*.bin")     ' session data files
             Try
-                Using reader As System.IO.FileStream = IO.File.OpenRead(sessionFile)                        ' read in files
-                    V = CType(binaryFormatter.Deserialize(reader), Session)                            ' read session data instance
-                    Sessions.Add(V)                                                                 ' add to sessions list
+                Using reader As FileStream = File.OpenRead(sessionFile)                        ' read in files
+                    LoadedSession = CType(binaryFormatter.Deserialize(reader), Session)                      ' read session data instance
+                    Sessions.Add(LoadedSession)                                                             ' add to sessions list
                 End Using
 
             Catch ex As Exception

@@ -244,12 +244,12 @@ Public Class ThemesDialog
                 Dim stream As Stream = File.Create(SaveFileDialog.FileName)
                 'temporarily set the user editable to false to prevent the local machine settings being saved
                 Dim th As Theme = DirectCast(ThemesList.SelectedItem, Theme)
-                Dim bo As Boolean = th.IsAuthorEditable
+                Dim WasAuthorEditable As Boolean = th.IsAuthorEditable
                 th.IsAuthorEditable = False
                 Try
                     formatter.Serialize(stream, th)
                 Finally
-                    th.IsAuthorEditable = bo
+                    th.IsAuthorEditable = WasAuthorEditable
                     stream.Close()
                 End Try
             Catch ex As Exception

@@ -65,6 +65,6 @@ Public Class TimesReport
 
         m_BestTime = MyBestTime
         ' VB's / divides as Double, so zero solves gives NaN or Infinity instead of an exception.
-        m_Average = CDbl(TimeSum / TotalSolves)
+        m_Average = TimeSum / TotalSolves
     End Sub
 End Class
